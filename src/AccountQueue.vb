@@ -15,18 +15,18 @@ Friend Class BeginLoginEventArgs
 End Class
 Friend Class EndLoginEventArgs
     Inherits EventArgs
-    Public Sub New(ByVal account As QQAccount, ByVal result As LoginResult)
+    Public Sub New(ByVal account As QQAccount, ByVal result As QQLoginResult)
         _account = account
         _result = result
     End Sub
     Private _account As QQAccount
-    Private _result As LoginResult
+    Private _result As QQLoginResult
     Public ReadOnly Property Account() As QQAccount
         Get
             Return _account
         End Get
     End Property
-    Public ReadOnly Property Result() As LoginResult
+    Public ReadOnly Property Result() As QQLoginResult
         Get
             Return _result
         End Get

@@ -4,15 +4,15 @@ Friend Class QQAccount
     Public Property Number As String
     Public Property Password As String
     Public Property NickName As String
-    Public Property Status As QQStatus
+    Public Property Status As QQOnlineStatus
     Public Property Remark As String
     Public Property LastLoginTime As String
 
     Public Property Process As System.Diagnostics.Process
 
-    Public Property MainWindow As QQWindow
+    Public Property MainWindow As QQMainWindow
 
-    Public Function CloneWidthStatus(ByVal newStatus As QQStatus) As QQAccount
+    Public Function CloneWidthStatus(ByVal newStatus As QQOnlineStatus) As QQAccount
         ' Shallow copy: the clone shares Process, MainWindow and any running closeThread with this
         ' entry.
         Dim Result = DirectCast(Me.MemberwiseClone, QQAccount)
@@ -40,6 +40,15 @@ Friend Class QQAccount
         CloseWidthWaring(Me.Process, Me.MainWindow)
         ' Cleared so a later Close can start again.
         closeThread = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' 关闭主窗口并等待客户端退出；到时仍未退出则结束它
+    ''' </summary>
+    Private Shared Sub CloseWidthWaring(ByVal process As Process, ByVal mainWindow As QQMainWindow)
+        If process Is Nothing OrElse process.HasExited Then Return
+        If mainWindow IsNot Nothing Then mainWindow.Close()
+        If Not process.WaitForExit(5000) Then process.Kill()
     End Sub
 
     Private closeThread As Thread

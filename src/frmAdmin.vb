@@ -33,7 +33,7 @@ Partial Friend Class frmAdmin
         '没有设置管理员密码
         If Me.SettingInterface.AdminPasswordIsEmpty Then
             '获取前一个 Form
-            Me.prevForm = ClassAllForms.GetForm(frmSetting)
+            Me.prevForm = ClassAllForms.GetForm(frmMain)
 
             '关闭自己
             Me.DialogResult = Windows.Forms.DialogResult.OK
@@ -53,7 +53,7 @@ Partial Friend Class frmAdmin
             '密码正确
             If Me.SettingInterface.AdminPasswordIsCorrect(Me.tbPassword.Password) Then
                 '获取前一个 Form
-                Me.prevForm = ClassAllForms.GetForm(frmSetting)
+                Me.prevForm = ClassAllForms.GetForm(frmMain)
 
                 '设置登录成功
                 Me.DialogResult = Windows.Forms.DialogResult.OK
@@ -63,11 +63,23 @@ Partial Friend Class frmAdmin
             Else
                 ' The form stays open so the password can be entered again. An empty password is
                 ' ignored entirely.
-                MessageBox.Show(frmSetting.msgMain, "密码错误，请重新输入")
+                MessageBox.Show(Me, "密码错误，请重新输入")
 
                 '清空内容
                 Me.tbPassword.Text = Nothing
             End If
         End If
+    End Sub
+
+    '载入的配置
+    Private ReadOnly Property SettingInterface As Profile
+        Get
+            Return Profile.ActualSettings
+        End Get
+    End Property
+
+    '设置窗体位置：屏幕中央
+    Private Sub SetFormPosition()
+        Me.CenterToScreen()
     End Sub
 End Class

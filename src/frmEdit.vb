@@ -1,6 +1,16 @@
 Friend Class frmEdit
     Private prevForm As Form
+    ''' <summary>为 True 时 tbPassword 中是所编辑帐户已保存的密码，而不是新输入的密码。</summary>
+    Private SavedPasswordBuffer As Boolean
+
+    ''' <summary>添加新帐户，或编辑 Account。</summary>
+    Friend Property EditMode As EditAccountMode
+    ''' <summary>所编辑的帐户；添加时在窗体显示后创建。</summary>
+    Friend Property Account As QQAccount
+
     Private Sub frmEdit_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        '把焦点还给打开本窗体的窗体
+        If Me.prevForm IsNot Nothing Then Me.prevForm.Activate()
     End Sub
     Private Sub frmEdit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         With Me
@@ -13,7 +23,34 @@ Friend Class frmEdit
         End With
     End Sub
     Private Sub frmEdit_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+        Me.prevForm = Me.Owner
+        Me.cbStatus.DataSource = [Enum].GetValues(GetType(QQOnlineStatus))
+        If Me.EditMode = EditAccountMode.Add Then
+            Me.Text = "添加帐号"
+            Me.Account = New QQAccount
+        Else
+            Me.Text = "编辑帐号"
+            Me.tbAccount.Text = Me.Account.Number
+            Me.tbPassword.Text = Me.Account.Password
+            Me.tbNickName.Text = Me.Account.NickName
+            Me.tbRemark.Text = Me.Account.Remark
+            Me.SavedPasswordBuffer = True
+        End If
+        Me.cbStatus.SelectedItem = Me.Account.Status
     End Sub
+    Private Sub tbPassword_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbPassword.TextChanged
+        '输入了新密码
+        SavedPasswordBuffer = False
+    End Sub
+    '帐户字段所在的文本框或组合框；其它控件引发 InvalidCastException
+    Private Function CTypeText(ByVal c As Control) As Control
+        If TypeOf c Is TextBoxBase OrElse TypeOf c Is ComboBox Then Return c
+        Throw New InvalidCastException(c.Name)
+    End Function
+    '与字段配对的标签：tbNickName 与 labNickName，cbStatus 与 labStatus……
+    Private Function ComplementControl(ByVal c As Control) As Control
+        Return Me.Controls("lab" & c.Name.Substring(2))
+    End Function
     Private Sub cbStatus_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cbStatus.KeyDown
         ' Every key on the status box is marked handled.
         e.Handled = True
@@ -59,6 +96,14 @@ Friend Class frmEdit
 
     End Sub
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
+        With Me.Account
+            .Number = Me.tbAccount.Text
+            '没有输入新密码时保留原来的密码
+            If Not SavedPasswordBuffer Then .Password = Me.tbPassword.Password
+            .NickName = Me.tbNickName.Text
+            .Status = CType(Me.cbStatus.SelectedItem, QQOnlineStatus)
+            .Remark = Me.tbRemark.Text
+        End With
         SavedPasswordBuffer = False
     End Sub
 

@@ -36,7 +36,7 @@ Partial Friend Class frmMain
     End Sub
     Private Sub LoginManager_EndLogin(ByVal sender As Object, ByVal e As EndLoginEventArgs)
     End Sub
-    Private Function GetResultString(ByVal result As LoginResult) As String
+    Private Function GetResultString(ByVal result As QQLoginResult) As String
         Return ""
     End Function
     Private Sub LoginManager_QueueEmpty(ByVal sender As Object, ByVal e As EventArgs)
@@ -44,6 +44,15 @@ Partial Friend Class frmMain
 #End Region
 
 #Region "FormEvents"
+
+    ''' <summary>
+    ''' 关闭程序所有窗体
+    ''' </summary>
+    Public Shared Sub CloseForms()
+        For Each openForm As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+            openForm.Close()
+        Next
+    End Sub
 
     Private Sub frmMain_Load(ByVal sender As Object, ByVal e As EventArgs)
     End Sub
@@ -88,7 +97,7 @@ Partial Friend Class frmMain
 
     Public Sub LoginSelectedAccounts(ByVal showPrompt As Boolean)
     End Sub
-    Public Sub LoginSelectedAccountsWithStatus(ByVal status As QQStatus, ByVal showPrompt As Boolean)
+    Public Sub LoginSelectedAccountsWithStatus(ByVal status As QQOnlineStatus, ByVal showPrompt As Boolean)
     End Sub
 
     Private Sub CloseAccount_Click(ByVal sender As Object, ByVal e As EventArgs)

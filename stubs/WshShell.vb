@@ -1,0 +1,1 @@
+' Stand-in for Windows Script Host's WScript.Shell (COM), which this machine lacks.
