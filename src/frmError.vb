@@ -2,10 +2,22 @@ Friend Class frmError
 
     Private prevForm As Form
 
-    Private Sub frmError_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmError_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        '用户关闭时只隐藏，保留列表
+        If e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True
+            Me.Hide()
+        End If
     End Sub
 
     Private Sub frmError_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Me.prevForm = Me.Owner
+    End Sub
+
+    Private Sub btnClose_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnClose.Click
+        Me.Hide()
+        Me.prevForm.WindowState = FormWindowState.Normal
+        Me.prevForm.Focus()
     End Sub
 
     ''' <summary>
@@ -25,6 +37,12 @@ Friend Class frmError
     End Sub
 
     Private Sub RetryLoginSelectedAccount()
+        '重新加入主窗体的登录队列
+        Dim main As frmMain = DirectCast(Me.prevForm, frmMain)
+        For Each item As ListViewItem In Me.lvError.SelectedItems.Cast(Of ListViewItem)().ToArray()
+            main.LoginManager.Login(DirectCast(item.Tag, QQAccount), False)
+            item.Remove()
+        Next
     End Sub
 
     Private Sub cmRemoveAccount_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmRemoveAccount.Click
@@ -32,6 +50,9 @@ Friend Class frmError
     End Sub
 
     Private Sub RemoveSelectedAccount()
+        For Each item As ListViewItem In Me.lvError.SelectedItems.Cast(Of ListViewItem)().ToArray()
+            item.Remove()
+        Next
     End Sub
 
     Private Sub cmGotoAccount_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmGotoAccount.Click

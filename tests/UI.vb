@@ -35,4 +35,26 @@ Module UI
         Return file
     End Function
 
+    ''' <summary>A fresh profile holding the given accounts (number, nickname "N"+number, a password hash), then the main window shown on it.</summary>
+    Function OpenMain(ParamArray numbers As String()) As frmMain
+        NewProfile()
+        For Each number In numbers
+            Profile.ActualSettings.Accounts.Add(New QQAccount With {.Number = number, .NickName = "N" & number, .Password = PasswordTextBox.GetHash(number)})
+        Next
+        Dim main As New frmMain
+        main.Show()
+        WaitFor(Function() main.Visible)
+        Return main
+    End Function
+
+    Function Numbers(main As frmMain) As String()
+        Return main.lvAccounts.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text).ToArray()
+    End Function
+
+    Sub SelectRows(main As frmMain, ParamArray rows As Integer())
+        For Each item As ListViewItem In main.lvAccounts.Items
+            item.Selected = rows.Contains(item.Index)
+        Next
+    End Sub
+
 End Module
