@@ -10,8 +10,6 @@ Public Class MessageTests
                                      count = f.ilIcons.Images.Count
                                      f.btnButton1.PerformClick()
                                  End Sub)
-        ' A program run by an earlier test leaves a quit message that would end the next modal loop at once.
-        WaitFor(Function() False, 500)
         Dim r = MessageEx.ShowErrorMessage("无法读取文件", "导入")
         Assert.Equal(frmMessage.MessageResult.OK, r)
         Assert.Equal("无法读取文件", text)
