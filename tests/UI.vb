@@ -13,11 +13,11 @@ Module UI
         Return condition()
     End Function
 
-    ''' <summary>Runs the action on the first form of type T that opens (a modal dialog), then returns.</summary>
-    Sub WhenShown(Of T As Form)(action As Action(Of T))
+    ''' <summary>Runs the action on the first visible form of type T (that matches) once it opens (a modal dialog), then returns.</summary>
+    Sub WhenShown(Of T As Form)(action As Action(Of T), Optional match As Func(Of T, Boolean) = Nothing)
         Dim timer As New Timer With {.Interval = 50}
         AddHandler timer.Tick, Sub()
-                                   Dim f = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
+                                   Dim f = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible AndAlso (match Is Nothing OrElse match(x)))
                                    If f IsNot Nothing Then
                                        timer.Stop()
                                        timer.Dispose()
