@@ -10,6 +10,8 @@ Partial Friend Class frmAdmin
             ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Any close not marked OK, including Cancel, Esc and the title-bar close button, ends the
         ' whole program. The OK branch needs prevForm to be set before closing.
+        ' Application.Exit closes this form again: nothing more to do then.
+        If e.CloseReason = CloseReason.ApplicationExitCall Then Return
         If Me.DialogResult <> Windows.Forms.DialogResult.OK Then
             '关闭程序所有窗体
             frmMain.CloseForms()

@@ -129,10 +129,18 @@ Partial Friend Class frmMain
     ''' 关闭程序所有窗体
     ''' </summary>
     Public Shared Sub CloseForms()
-        For Each openForm As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-            openForm.Close()
-        Next
+        '关闭中的窗体会再次调用本过程
+        If closingForms Then Return
+        closingForms = True
+        Try
+            For Each openForm As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                openForm.Close()
+            Next
+        Finally
+            closingForms = False
+        End Try
     End Sub
+    Private Shared closingForms As Boolean
 
     Private Sub frmMain_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         For Each account As QQAccount In Profile.ActualSettings.Accounts
@@ -148,8 +156,15 @@ Partial Friend Class frmMain
         '设置了管理员密码时，验证通过前隐藏主窗体
         If Not Profile.ActualSettings.AdminPasswordIsEmpty Then
             Me.Hide()
-            Call New frmAdmin().Show()
+            Me.BeginInvoke(New MethodInvoker(AddressOf ShowAdminDialog))
         End If
+    End Sub
+
+    '在 Shown 之后验证，frmAdmin 通过时再显示本窗体
+    Private Sub ShowAdminDialog()
+        Using admin As New frmAdmin
+            admin.ShowDialog()
+        End Using
     End Sub
 
     '把帐户加入列表

@@ -1,13 +1,5 @@
 Public Class AdminTests
 
-    Private Shared Function OpenWithPassword(password As String) As frmMain
-        NewProfile()
-        Profile.ActualSettings.AdminPassword = PasswordTextBox.GetHash(password)
-        Dim main As New frmMain
-        main.Show()
-        Return main
-    End Function
-
     Private Shared Function Gate() As frmAdmin
         Return Application.OpenForms.OfType(Of frmAdmin)().FirstOrDefault()
     End Function
@@ -24,18 +16,36 @@ Public Class AdminTests
 
     <Fact>
     Sub AWrongPasswordIsRefusedAndTheRightOneShowsTheMainWindow()
-        Dim main = OpenWithPassword("admin")
-        Assert.True(WaitFor(Function() Gate() IsNot Nothing AndAlso Gate().Visible))
-        Assert.False(main.Visible)
-        WhenShown(Of Form)(Sub(f) f.Close(), Function(f) f.GetType().Name = "MessageBoxForm")
-        Gate().tbPassword.Text = "wrong"
-        Gate().btnOK.PerformClick()
-        Assert.Equal("", Gate().tbPassword.Text)
-        Assert.False(main.Visible)
-        Gate().tbPassword.Text = "admin"
-        Gate().btnOK.PerformClick()
+        Dim afterWrong As String = Nothing, mainShown As Boolean = True
+        NewProfile()
+        Profile.ActualSettings.AdminPassword = PasswordTextBox.GetHash("admin")
+        Dim main As New frmMain
+        WhenShown(Of frmAdmin)(Sub(gate)
+                                   mainShown = main.Visible
+                                   WhenShown(Of Form)(Sub(box) box.Close(), Function(box) box.GetType().Name = "MessageBoxForm")
+                                   gate.tbPassword.Text = "wrong"
+                                   gate.btnOK.PerformClick()
+                                   afterWrong = gate.tbPassword.Text
+                                   gate.tbPassword.Text = "admin"
+                                   gate.btnOK.PerformClick()
+                               End Sub)
+        main.Show()
         Assert.True(WaitFor(Function() main.Visible AndAlso Gate() Is Nothing))
+        Assert.False(mainShown)
+        Assert.Equal("", afterWrong)
         main.Close()
+    End Sub
+
+    <Fact>
+    Sub CancelEndsTheProgram()
+        NewProfile()
+        Profile.ActualSettings.AdminPassword = PasswordTextBox.GetHash("a")
+        Dim main As New frmMain
+        WhenShown(Of frmAdmin)(Sub(f) f.btnCancel.PerformClick())
+        main.Show()
+        Assert.True(WaitFor(Function() main.IsDisposed AndAlso Application.OpenForms.Count = 0))
+        ' Application.Exit leaves a quit message that would end the next test's modal loop at once.
+        WaitFor(Function() False, 500)
     End Sub
 
     <Fact>
