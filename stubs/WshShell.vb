@@ -26,8 +26,6 @@ Public Class WshShortcut
     Public Property TargetPath As String
     Public Property Arguments As String
     Public Property WorkingDirectory As String
-    Public Property Description As String
-    Public Property IconLocation As String
 
     ''' <summary>
     ''' 写出快捷方式文件
@@ -36,9 +34,7 @@ Public Class WshShortcut
         System.IO.File.WriteAllLines(FullName, {
             "TargetPath=" & TargetPath,
             "Arguments=" & Arguments,
-            "WorkingDirectory=" & WorkingDirectory,
-            "Description=" & Description,
-            "IconLocation=" & IconLocation})
+            "WorkingDirectory=" & WorkingDirectory})
     End Sub
 
 End Class

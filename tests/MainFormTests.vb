@@ -48,3 +48,25 @@ Public Class MainFormTests
     End Sub
 
 End Class
+
+Public Class ShortcutTests
+
+    <Fact>
+    Sub ShortcutsStartTheClientWithEachSelectedAccountsCommand()
+        Dim main = OpenMain("1", "2", "3")
+        Profile.ActualSettings.ClientPath = "/opt/qq/QQ.exe"
+        SelectRows(main, 0, 2)
+        main.cmCreateShortcuts.PerformClick()
+        Dim desktop = Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory)
+        For Each number In {"1", "3"}
+            Dim file = Path.Combine(desktop, "N" & number & "(" & number & ").lnk")
+            Dim lines = IO.File.ReadAllLines(file)
+            IO.File.Delete(file)
+            Assert.Contains("TargetPath=/opt/qq/QQ.exe", lines)
+            Assert.Contains("Arguments=/START QQUIN:" & number & " PWDHASH:" & PasswordTextBox.GetHash(number), lines)
+        Next
+        Assert.False(IO.File.Exists(Path.Combine(desktop, "N2(2).lnk")))
+        main.Close()
+    End Sub
+
+End Class
