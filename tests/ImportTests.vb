@@ -45,18 +45,31 @@ Public Class ImportTests
     <Fact>
     Sub AnExportReadBackByAnImportGivesTheSameAccounts()
         Dim file = TempFile()
-        Dim accounts As New List(Of QQAccount) From {
-            New QQAccount With {.Number = "10001", .Password = PasswordTextBox.GetHash("a"), .NickName = "张三", .Status = QQOnlineStatus.Busy, .Remark = "x, y"},
-            New QQAccount With {.Number = "10002", .Password = PasswordTextBox.GetHash("b"), .NickName = "", .Remark = ""}}
-        Using export As New frmImport With {.TransformMode = TransformMode.Export, .Accounts = accounts}
-            Assert.Equal(DialogResult.OK, Show(export, AllFields(file)))
-            Assert.Equal("导出文件名:", export.labFile.Text)
-        End Using
+        Dim main = OpenMain("10001", "10002")
+        Dim accounts = main.lvAccounts.Items.Cast(Of ListViewItem)().Select(Function(i) DirectCast(i.Tag, QQAccount)).ToList()
+        With accounts(0)
+            .NickName = "张三"
+            .Status = QQOnlineStatus.Busy
+            .Remark = "x, y"
+        End With
+        accounts(1).Remark = ""
+        Dim exported = accounts.Select(AddressOf Describe).ToArray()
+        Dim label As String = Nothing
+        WhenShown(Of frmImport)(Sub(f)
+                                    label = f.labFile.Text
+                                    AllFields(file)(f)
+                                End Sub)
+        main.mnuExportAccount.PerformClick()
+        Assert.Equal("导出文件名:", label)
         Assert.Equal("10001," & accounts(0).Password & "|张三|Busy|x, y", IO.File.ReadAllLines(file)(0))
-        Using import As New frmImport With {.TransformMode = TransformMode.Import}
-            Assert.Equal(DialogResult.OK, Show(import, AllFields(file)))
-            Assert.Equal(accounts.Select(AddressOf Describe), import.Accounts.Select(AddressOf Describe))
-        End Using
+        main.mnuSelectAll.PerformClick()
+        main.mnuDeleteAccount.PerformClick()
+        WhenShown(Of frmImport)(AllFields(file))
+        main.mnuImportAccount.PerformClick()
+        Dim imported = main.lvAccounts.Items.Cast(Of ListViewItem)().Select(Function(i) Describe(DirectCast(i.Tag, QQAccount)))
+        Assert.Equal(exported, imported)
+        Assert.Equal(exported, Profile.Load(Profile.FileName).Accounts.Select(AddressOf Describe))
+        main.Close()
     End Sub
 
     <Fact>
