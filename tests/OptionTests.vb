@@ -2,12 +2,17 @@ Public Class OptionTests
 
     Const RunKey = "HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Run"
 
-    ' Opens the dialog as frmMain does and runs the action once it shows; the action must close it.
+    ' Opens the dialog from frmMain's Tools menu and runs the action once it shows; the action must close it.
     Private Shared Function ShowOption(action As Action(Of frmOption)) As DialogResult
-        WhenShown(Of frmOption)(action)
-        Using f As New frmOption
-            Return f.ShowDialog()
+        Dim dialog As frmOption = Nothing
+        WhenShown(Of frmOption)(Sub(f)
+                                    dialog = f
+                                    action(f)
+                                End Sub)
+        Using main As New frmMain
+            main.mnuOption.PerformClick()
         End Using
+        Return dialog.DialogResult
     End Function
 
     <Fact>
