@@ -79,4 +79,21 @@ Public Class LoginTests
         Finish(main)
     End Sub
 
+    <Fact>
+    Sub AHiddenLoginHidesTheClientAndAutoExitAsksFirst()
+        Dim main = OpenWithClient("4004")
+        Profile.ActualSettings.AutoExit = True
+        Dim question As String = Nothing
+        WhenShown(Of frmMessage)(Sub(m)
+                                     question = m.labText.Text
+                                     m.btnButton1.PerformClick()
+                                 End Sub)
+        main.LoginManager.Login(Account(main, 0), True)
+        Assert.True(WaitFor(Function() main.IsDisposed))
+        Assert.Equal("帐号已全部登录，是否退出登录器？", question)
+        Dim client = Account(main, 0).Process
+        Assert.Equal(ProcessWindowStyle.Hidden, client.StartInfo.WindowStyle)
+        client.Kill()
+    End Sub
+
 End Class
