@@ -352,16 +352,16 @@ Partial Friend Class frmMain
         SetEnabled(HaveOnline(selected), Me.cmCloseAccount)
         SetEnabled(selected.Count > 0, Me.cmDeleteAccount, Me.cmCreateShortcuts)
         SetEnabled(selected.Count = 1, Me.cmEditAccount)
-        SetEnabled(selected.Count = 1 AndAlso selected(0).Index > 0, Me.cmMoveUp)
-        SetEnabled(selected.Count = 1 AndAlso selected(0).Index < Me.lvAccounts.Items.Count - 1, Me.cmMoveDown)
+        SetEnabled(MoveTarget(MoveDirection.Up) >= 0, Me.cmMoveUp)
+        SetEnabled(MoveTarget(MoveDirection.Down) >= 0, Me.cmMoveDown)
     End Sub
 
     Private Sub mnuEdit_DropDownOpening(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEdit.DropDownOpening
         Dim selected As SelectedListViewItemCollection = Me.lvAccounts.SelectedItems
         SetEnabled(selected.Count > 0, Me.mnuDeleteAccount)
         SetEnabled(selected.Count = 1, Me.mnuEditAccount)
-        SetEnabled(selected.Count = 1 AndAlso selected(0).Index > 0, Me.mnuMoveUp)
-        SetEnabled(selected.Count = 1 AndAlso selected(0).Index < Me.lvAccounts.Items.Count - 1, Me.mnuMoveDown)
+        SetEnabled(MoveTarget(MoveDirection.Up) >= 0, Me.mnuMoveUp)
+        SetEnabled(MoveTarget(MoveDirection.Down) >= 0, Me.mnuMoveDown)
         SetEnabled(Me.lvAccounts.Items.Count > 0, Me.mnuSelectAll, Me.mnuSelectInverted)
     End Sub
 
@@ -413,16 +413,22 @@ Partial Friend Class frmMain
 
     '上移或下移选中的一个帐户
     Private Sub MoveSelectedItem(ByVal direction As MoveDirection)
-        If Me.lvAccounts.SelectedItems.Count <> 1 Then Return
+        Dim index As Integer = MoveTarget(direction)
+        If index < 0 Then Return
         Dim item As ListViewItem = Me.lvAccounts.SelectedItems(0)
-        Dim index As Integer = item.Index + If(direction = MoveDirection.Up, -1, 1)
-        If index < 0 OrElse index >= Me.lvAccounts.Items.Count Then Return
         item.Remove()
         Me.lvAccounts.Items.Insert(index, item)
         item.Selected = True
         Me.ListItemMoved = True
         SaveProfile()
     End Sub
+
+    '选中的一个帐户移动后的位置；没有恰好选中一个或已在首尾时为 -1
+    Private Function MoveTarget(ByVal direction As MoveDirection) As Integer
+        If Me.lvAccounts.SelectedItems.Count <> 1 Then Return -1
+        Dim index As Integer = Me.lvAccounts.SelectedItems(0).Index + If(direction = MoveDirection.Up, -1, 1)
+        Return If(index >= 0 AndAlso index < Me.lvAccounts.Items.Count, index, -1)
+    End Function
 
 #End Region
 
