@@ -165,6 +165,8 @@ Partial Friend Class frmMain
         Using admin As New frmAdmin
             admin.ShowDialog()
         End Using
+        '取消时本窗体已在对话框中关闭，Mono 的退出消息发给已销毁的窗体：放开它再结束程序的消息循环
+        If Me.IsDisposed Then My.Application.ApplicationContext.MainForm = Nothing : Application.ExitThread()
     End Sub
 
     '把帐户加入列表

@@ -40,12 +40,24 @@ Public Class AdminTests
     Sub CancelEndsTheProgram()
         NewProfile()
         Profile.ActualSettings.AdminPassword = PasswordTextBox.GetHash("a")
-        Dim main As New frmMain
         WhenShown(Of frmAdmin)(Sub(f) f.btnCancel.PerformClick())
-        main.Show()
-        Assert.True(WaitFor(Function() main.IsDisposed AndAlso Application.OpenForms.Count = 0))
-        ' Application.Exit leaves a quit message that would end the next test's modal loop at once.
+        ' The program's own start; a run still going after a few seconds is ended by the guard and the test fails.
+        Dim app = Global.QQ登录器.My.MyProject.Application
+        Dim hung = False
+        Dim guard As New Timer With {.Interval = 5000}
+        AddHandler guard.Tick, Sub()
+                                   hung = True
+                                   app.ApplicationContext.MainForm = Nothing
+                                   Application.ExitThread()
+                               End Sub
+        guard.Start()
+        app.Run(New String() {})
+        guard.Dispose()
+        ' The ended run leaves a quit message that would end the next test's modal loop at once.
         WaitFor(Function() False, 500)
+        Assert.False(hung)
+        Assert.Equal(0, Application.OpenForms.Count)
+        Assert.True(File.Exists(Profile.FileName))
     End Sub
 
     <Fact>
