@@ -58,6 +58,7 @@ Partial Class frmError
         'lvError
         '
         Me.lvError.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.chNickName, Me.chAccount, Me.chErrorCode})
+        Me.lvError.ContextMenuStrip = Me.cmError
         Me.lvError.Dock = System.Windows.Forms.DockStyle.Fill
         Me.lvError.FullRowSelect = True
         Me.lvError.HeaderStyle = System.Windows.Forms.ColumnHeaderStyle.Nonclickable

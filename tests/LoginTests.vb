@@ -71,7 +71,7 @@ Public Class LoginTests
         Assert.True(errorForm.Visible)
         Profile.ActualSettings.ClientPath = Client
         failed().Selected = True
-        errorForm.cmRetryLogin.PerformClick()
+        errorForm.lvError.ContextMenuStrip.Items("cmRetryLogin").PerformClick()
         Assert.Null(failed())
         Assert.True(WaitFor(Function() State(main, 0) = QQAccountState.Online))
         errorForm.btnClose.PerformClick()
