@@ -16,6 +16,11 @@ Friend Class frmImport
     Private Const FieldPassword As String = "密码"
 
     Private Sub frmImport_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        '确定时读写文件，出错则保持窗体打开（Mono 在 btnOK 的 Click 之前就关闭窗体）
+        If Me.DialogResult = System.Windows.Forms.DialogResult.OK AndAlso Not Me.TransformAccounts() Then
+            e.Cancel = True
+            Return
+        End If
         '把返回值传会跳转过来的窗体
         If Me.prevForm Is Nothing Then Return
         ' Copies OK or Cancel to the calling form. This is skipped when neither lookup in Load
@@ -69,7 +74,10 @@ Friend Class frmImport
 
     End Sub
 
-    Private Sub btnOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOK.Click
+    ''' <summary>
+    ''' 按格式导入或导出帐号；出错时提示并返回 False
+    ''' </summary>
+    Private Function TransformAccounts() As Boolean
         Try
             If Me.TransformMode = TransformMode.Import Then
                 '按格式读取每一个非空行
@@ -82,12 +90,12 @@ Friend Class frmImport
                 '每个帐号按格式写一行
                 System.IO.File.WriteAllLines(Me.tbFile.Text, Me.Accounts.Select(AddressOf Me.WriteAccount))
             End If
+            Return True
         Catch ex As Exception
             MessageEx.ShowErrorMessage(ex.Message, "错误提示")
-            '保持窗体打开
-            Me.DialogResult = System.Windows.Forms.DialogResult.None
+            Return False
         End Try
-    End Sub
+    End Function
 
     ''' <summary>
     ''' 按格式从一行读出帐号：字段取到下一个分隔符为止（没有则到行尾）

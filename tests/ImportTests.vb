@@ -139,7 +139,7 @@ Public Class ImportTests
     <Fact>
     Sub AFileThatCannotBeReadShowsAnErrorAndKeepsTheDialogOpen()
         Using import As New frmImport With {.TransformMode = TransformMode.Import}
-            Dim answered = False
+            Dim answered = False, stillOpen = False
             Dim result = Show(import, Sub(f)
                 f.tbFile.Text = TempFile()
                 WhenShown(Of frmMessage)(Sub(m)
@@ -148,9 +148,13 @@ Public Class ImportTests
                 End Sub)
                 f.btnOK.PerformClick()
                 ' still open after the message: cancel it then
-                WhenShown(Of frmImport)(Sub(x) x.btnCancel.PerformClick())
+                WhenShown(Of frmImport)(Sub(x)
+                    stillOpen = True
+                    x.btnCancel.PerformClick()
+                End Sub)
             End Sub)
             Assert.True(answered)
+            Assert.True(stillOpen)
             Assert.Equal(DialogResult.Cancel, result)
             Assert.Null(import.Accounts)
         End Using
