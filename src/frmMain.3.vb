@@ -50,7 +50,7 @@ Partial Class frmMain
 
                     '根据WebID排序
                     '数字排序,无反向功能
-                    Return CInt(itemx.SubItems(CST_ID).Text) > CInt(itemy.SubItems(CST_ID).Text)
+                    Return CInt(itemx.SubItems(CST_ID).Text).CompareTo(CInt(itemy.SubItems(CST_ID).Text))
                 Case CST_HEALTH, CST_QUALITY
 
                     '根据健康度或质量排序
@@ -67,11 +67,11 @@ Partial Class frmMain
                     If ix = 0 Then Return 1
                     If iy = 0 Then Return -1
 
-                    Return If(Reverse, iy > ix, ix > iy)
+                    Return If(Reverse, iy.CompareTo(ix), ix.CompareTo(iy))
                 Case CST_LOGIN_TIME
 
                     ' CDate parses with the current culture. Unparseable text throws.
-                    Return If(Reverse, CDate(itemy.SubItems(Column).Text) > CDate(itemx.SubItems(Column).Text), CDate(itemx.SubItems(Column).Text) > CDate(itemy.SubItems(Column).Text))
+                    Return If(Reverse, CDate(itemy.SubItems(Column).Text).CompareTo(CDate(itemx.SubItems(Column).Text)), CDate(itemx.SubItems(Column).Text).CompareTo(CDate(itemy.SubItems(Column).Text)))
                 Case CST_STATUS
                     '状态相同则视为相等,离线的排在后面
                     If itemx.ImageIndex = itemy.ImageIndex Then Return 0
@@ -79,7 +79,7 @@ Partial Class frmMain
                     ' Reverse.
                     If itemx.ImageIndex = CST_OFFLINE Then Return 1
                     If itemy.ImageIndex = CST_OFFLINE Then Return -1
-                    Return If(Reverse, itemy.ImageIndex > itemx.ImageIndex, itemx.ImageIndex > itemy.ImageIndex)
+                    Return If(Reverse, itemy.ImageIndex.CompareTo(itemx.ImageIndex), itemx.ImageIndex.CompareTo(itemy.ImageIndex))
                 Case Else
 
                     '按文字排序
