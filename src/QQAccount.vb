@@ -13,10 +13,11 @@ Friend Class QQAccount
     Public Property MainWindow As QQMainWindow
 
     Public Function CloneWidthStatus(ByVal newStatus As QQOnlineStatus) As QQAccount
-        ' Shallow copy: the clone shares Process, MainWindow and any running closeThread with this
-        ' entry.
+        ' Shallow copy: the clone shares Process and MainWindow with this entry, but not a close
+        ' running on it.
         Dim Result = DirectCast(Me.MemberwiseClone, QQAccount)
         Result.Status = newStatus
+        Result.closeThread = Nothing
         Return Result
     End Function
 

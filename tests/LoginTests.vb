@@ -58,6 +58,21 @@ Public Class LoginTests
     End Sub
 
     <Fact>
+    Sub AStatusCopyMadeWhileItsAccountClosesClosesItsOwnClient()
+        Dim arguments = "/START QQUIN:6006 PWDHASH:" & PasswordTextBox.GetHash("6006")
+        Dim closing As New QQAccount With {.Number = "6006", .Process = Process.Start(Client, arguments)}
+        closing.Close()
+        Dim copy = closing.CloneWidthStatus(QQOnlineStatus.Busy)
+        copy.Process = Process.Start(Client, arguments)
+        copy.MainWindow = New QQMainWindow(copy.Process)
+        copy.Close()
+        Dim closed = copy.Process.WaitForExit(3000)
+        If Not closed Then copy.Process.Kill()
+        closing.Process.Kill()
+        Assert.True(closed)
+    End Sub
+
+    <Fact>
     Sub RetryFromTheErrorListLogsInAgain()
         Dim main = OpenWithClient("3003")
         Profile.ActualSettings.ClientPath = Client & ".missing"
