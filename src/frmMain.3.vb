@@ -54,7 +54,7 @@ Partial Class frmMain
                 Case CST_HEALTH, CST_QUALITY
 
                     '根据健康度或质量排序
-                    If itemx.SubItems(Column).Text = "" Then Return -1
+                    If itemx.SubItems(Column).Text = "" Then Return If(itemy.SubItems(Column).Text = "", 0, -1)
                     If itemy.SubItems(Column).Text = "" Then Return 1
 
                     '转换成数字
@@ -64,7 +64,7 @@ Partial Class frmMain
                     Dim iy As Integer = CInt(itemy.SubItems(Column).Text.Trim("%"c))
 
                     '健康度等不为0的排在前面
-                    If ix = 0 Then Return 1
+                    If ix = 0 Then Return If(iy = 0, 0, 1)
                     If iy = 0 Then Return -1
 
                     Return If(Reverse, iy.CompareTo(ix), ix.CompareTo(iy))
