@@ -59,8 +59,9 @@ Public Class LoginTests
 
     <Fact>
     Sub AStatusCopyMadeWhileItsAccountClosesClosesItsOwnClient()
-        Dim arguments = "/START QQUIN:6006 PWDHASH:" & PasswordTextBox.GetHash("6006")
-        Dim closing As New QQAccount With {.Number = "6006", .Process = Process.Start(Client, arguments)}
+        Dim closing As New QQAccount With {.Number = "6006", .Password = PasswordTextBox.GetHash("6006")}
+        Dim arguments = LoginManager.GetLoginArguments(closing)
+        closing.Process = Process.Start(Client, arguments)
         closing.Close()
         Dim copy = closing.CloneWidthStatus(QQOnlineStatus.Busy)
         copy.Process = Process.Start(Client, arguments)
