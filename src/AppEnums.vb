@@ -31,7 +31,7 @@ End Enum
 ''' <summary>
 ''' Values run 0 to 4 in declared order.
 ''' </summary>
-Friend Enum AccountListColumeIndices
+Friend Enum AccountListColumnIndices
     Nickname
     Account
     LoginTime

@@ -12,7 +12,7 @@ Friend Class QQAccount
 
     Public Property MainWindow As QQMainWindow
 
-    Public Function CloneWidthStatus(ByVal newStatus As QQOnlineStatus) As QQAccount
+    Public Function CloneWithStatus(ByVal newStatus As QQOnlineStatus) As QQAccount
         ' Shallow copy: the clone shares Process and MainWindow with this entry, but not a close
         ' running on it.
         Dim Result = DirectCast(Me.MemberwiseClone, QQAccount)
@@ -38,7 +38,7 @@ Friend Class QQAccount
     End Sub
 
     Private Sub CloseThreadProc()
-        CloseWidthWaring(Me.Process, Me.MainWindow)
+        CloseWithWaiting(Me.Process, Me.MainWindow)
         ' Cleared so a later Close can start again.
         closeThread = Nothing
     End Sub
@@ -46,7 +46,7 @@ Friend Class QQAccount
     ''' <summary>
     ''' 关闭主窗口并等待客户端退出；到时仍未退出则结束它
     ''' </summary>
-    Private Shared Sub CloseWidthWaring(ByVal process As Process, ByVal mainWindow As QQMainWindow)
+    Private Shared Sub CloseWithWaiting(ByVal process As Process, ByVal mainWindow As QQMainWindow)
         If process Is Nothing OrElse process.HasExited Then Return
         If mainWindow IsNot Nothing Then mainWindow.Close()
         If Not process.WaitForExit(5000) Then process.Kill()

@@ -91,7 +91,7 @@ Partial Friend Class frmMain
             account.Process = e.Account.Process
             account.MainWindow = e.Account.MainWindow
             account.LastLoginTime = DateTime.Now.ToString()
-            item.SubItems(AccountListColumeIndices.LoginTime).Text = account.LastLoginTime
+            item.SubItems(AccountListColumnIndices.LoginTime).Text = account.LastLoginTime
             SetState(item, QQAccountState.Online)
         Else
             SetState(item, QQAccountState.Offline)
@@ -282,7 +282,7 @@ Partial Friend Class frmMain
         LoginSelectedAccounts(Function(account) account, showPrompt)
     End Sub
     Public Sub LoginSelectedAccountsWithStatus(ByVal status As QQOnlineStatus, ByVal showPrompt As Boolean)
-        LoginSelectedAccounts(Function(account) account.CloneWidthStatus(status), showPrompt)
+        LoginSelectedAccounts(Function(account) account.CloneWithStatus(status), showPrompt)
     End Sub
 
     '把选中的离线帐户加入登录队列；右键登录的登录后隐藏
@@ -394,8 +394,8 @@ Partial Friend Class frmMain
         Dim item As ListViewItem = Me.lvAccounts.SelectedItems(0)
         Using edit As New frmEdit With {.EditMode = EditAccountMode.Edit, .Account = DirectCast(item.Tag, QQAccount)}
             If edit.ShowDialog(Me) <> DialogResult.OK Then Return
-            item.SubItems(AccountListColumeIndices.Nickname).Text = edit.Account.NickName
-            item.SubItems(AccountListColumeIndices.Account).Text = edit.Account.Number
+            item.SubItems(AccountListColumnIndices.Nickname).Text = edit.Account.NickName
+            item.SubItems(AccountListColumnIndices.Account).Text = edit.Account.Number
         End Using
         SaveProfile()
     End Sub

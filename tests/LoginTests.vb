@@ -63,7 +63,7 @@ Public Class LoginTests
         Dim arguments = LoginManager.GetLoginArguments(closing)
         closing.Process = Process.Start(Client, arguments)
         closing.Close()
-        Dim copy = closing.CloneWidthStatus(QQOnlineStatus.Busy)
+        Dim copy = closing.CloneWithStatus(QQOnlineStatus.Busy)
         copy.Process = Process.Start(Client, arguments)
         copy.MainWindow = New QQMainWindow(copy.Process)
         copy.Close()
