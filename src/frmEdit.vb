@@ -57,8 +57,7 @@ Friend Class frmEdit
     End Sub
     Private Sub lnkCancelAll_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkCancelAll.LinkClicked
         'lnkCancelAll 取消全部，按下将清空所有文本框
-        Dim controlCollection As Control.ControlCollection = Me.Controls
-        For Each c As Control In controlCollection
+        For Each c As Control In Me.Controls
             Try
                 ' Only direct children of the form are visited, so controls nested in panels are
                 ' not cleared. Anything CTypeText throws for a control is swallowed by the empty
@@ -72,28 +71,17 @@ Friend Class frmEdit
     Private Sub TextBoxes_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbNickName.GotFocus, tbAccount.GotFocus, tbPassword.GotFocus, tbRemark.GotFocus, cbStatus.GotFocus
         Dim focusedCtrl As Control = sender
 
-        Dim controlCollection As Control.ControlCollection = Me.Controls
-        For Each c As Control In controlCollection
+        For Each c As Control In Me.Controls
             ' This is a substring test on the name, so any control whose name contains "tb" or
             ' "cb" anywhere is reset, not just the input fields.
             If c.Name.Contains("tb") Or c.Name.Contains("cb") Then
-                Dim tb As Control = ComplementControl(CTypeText(c))
-                tb.BackColor = tb.Parent.BackColor
+                Dim fieldLabel As Control = ComplementControl(CTypeText(c))
+                fieldLabel.BackColor = fieldLabel.Parent.BackColor
             End If
         Next
 
-
-        With focusedCtrl.Parent
-
-            With focusedCtrl
-
-                ComplementControl(focusedCtrl).Parent = focusedCtrl.Parent
-                ComplementControl(focusedCtrl).Visible = False
-
-            End With
-
-        End With
-
+        ComplementControl(focusedCtrl).Parent = focusedCtrl.Parent
+        ComplementControl(focusedCtrl).Visible = False
     End Sub
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         With Me.Account
