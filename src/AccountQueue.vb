@@ -79,15 +79,12 @@ Friend Class AccountQueue
     ''' 队列是否已包含该帐户
     ''' </returns>
     Public Function Contains(ByVal account As QQAccount) As Boolean
-        Dim flag As Boolean
         SyncLock Me._accounts
             ' The account argument must not be Nothing once the queue holds items, because its
             ' Equals is called on each entry.
-            flag =
-                Me._accounts.Exists(
+            Return Me._accounts.Exists(
                     Function(item) account.Equals(item.Key))
         End SyncLock
-        Return flag
     End Function
     ''' <summary>
     ''' 将帐户添加到队列尾部
