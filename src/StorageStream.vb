@@ -358,10 +358,10 @@ Friend Class StorageStream
             Return IsRemoved AndAlso (available = required OrElse available >= required + HeaderSize)
         End Function
         ''' <summary>
-        ''' 返回项头的字节；name 为 True 时其后留出名称的位置
+        ''' 返回项头的字节；withName 为 True 时其后留出名称的位置
         ''' </summary>
-        Public Function GetStruct(ByVal name As Boolean) As Byte()
-            Dim result(HeaderSize + If(name, NameLength, 0) - 1) As Byte
+        Public Function GetStruct(ByVal withName As Boolean) As Byte()
+            Dim result(HeaderSize + If(withName, NameLength, 0) - 1) As Byte
             result(0) = If(IsRemoved, CByte(1), CByte(0))
             BitConverter.GetBytes(NameLength).CopyTo(result, 1)
             BitConverter.GetBytes(DataLength).CopyTo(result, 5)
