@@ -15,7 +15,7 @@ Partial Friend Class frmMain
 
 #End Region
 
-#Region "小色块对话框的背景颜色调整代码"
+#Region "条目的背景颜色和状态"
     Private Sub PaintItemBackgroundColor()
         For index As Integer = 0 To Me.lvAccounts.Items.Count - 1
             PaintItemBackgroundColor(index)
@@ -386,7 +386,7 @@ Partial Friend Class frmMain
     End Sub
 #End Region
 
-#Region "贴图菜单事件"
+#Region "编辑帐号事件"
 
 
     Private Sub EditAccount_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditAccount.Click, btnEditAccount.Click, cmEditAccount.Click
